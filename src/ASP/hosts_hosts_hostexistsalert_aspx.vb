@@ -5,6 +5,7 @@ Namespace ASP
     ''' </summary>
     Public Class hosts_hosts_hostexistsalert_aspx
         Inherits Global.hosts_hosts_hostexistsalert
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
