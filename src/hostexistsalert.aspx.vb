@@ -37,7 +37,7 @@ Public Class hosts_hosts_hostexistsalert
 
             litHead.Text = Environment.NewLine & Common.ReturnCSSStyling()
 
-            Dim hostID As String = Host.QueryHostID(CType(Session("FullHostName"), String))
+            Dim hostID As String = Host.QueryHostID(Session("FullHostName"))
 
             ' The host name comes from the session and goes into label markup without further
             ' encoding, so it is HTML-encoded here. A missing session value encodes to an empty
